@@ -148,6 +148,10 @@ Public Class setup
             Case 4
                 Me.Hide()
                 Form1.ShowDialog()
+                If quit Then
+                    stopandquit()
+                    End
+                End If
         End Select
     End Sub
 

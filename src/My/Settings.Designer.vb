@@ -43,6 +43,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://download.shop.example/download/")> _
+        Public ReadOnly Property DownloadServer() As String
+            Get
+                Return CType(Me("DownloadServer"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
