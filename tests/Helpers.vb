@@ -1,6 +1,7 @@
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
+Imports main
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -69,3 +70,52 @@ Public Module Helpers
         Return data
     End Function
 End Module
+
+''' <summary>
+''' What each test starts from: a fresh folder standing in for the machine as the current folder, an
+''' empty download folder, a download server, and the program's shared values as at its start.
+''' </summary>
+Public MustInherit Class MachineTest
+    Implements IDisposable
+
+    Protected ReadOnly server As New TestServer
+    Protected ReadOnly machine As String = IO.Path.Combine(IO.Path.GetTempPath(), "machine-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly startFolder As String = Environment.CurrentDirectory
+
+    Protected Sub New()
+        IO.Directory.CreateDirectory(machine & "/downloads")
+        Environment.CurrentDirectory = machine
+        DownloadLocation = machine & "/downloads/"
+        backupserverUrl = server.Url & "backup/"
+        qaccUrl = server.Url & "qacc/"
+        qaccUpdateUrl = server.Url & "qacc/update/"
+        Prog2Install = "QACC"
+        ProgUrl = qaccUrl
+        lang = "th-th"
+        quit = False
+        MysqlUsername = ""
+    End Sub
+
+    ''' <summary>Form1 as setup opens it: loaded, shown, its Shown handler run.</summary>
+    Protected Function OpenForm1() As Form1
+        Dim form As Form1 = main.My.MyProject.Forms.Form1
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    ''' <summary>Runs one tick of Form1's step timer and stops the timer, as if its next tick had not come yet.</summary>
+    Protected Sub Tick(ByVal form As Form1)
+        CallMember(form, "Timer1_Tick", form, EventArgs.Empty)
+        form.Timer1.Enabled = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.CurrentDirectory = startFolder
+        server.Dispose()
+        main.My.MyProject.Forms.Form1 = Nothing
+        main.My.MyProject.Forms.setup = Nothing
+        main.My.MyProject.Forms.mysqlfrm = Nothing
+        main.My.MyProject.Forms.msgfrmask = Nothing
+    End Sub
+End Class

@@ -2,19 +2,7 @@ Imports System.IO
 Imports main
 
 Public Class SetupTests
-    Implements IDisposable
-
-    Private ReadOnly server As New TestServer
-
-    Public Sub New()
-        backupserverUrl = server.Url & "backup/"
-        qaccUrl = server.Url & "qacc/"
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        server.Dispose()
-        main.My.MyProject.Forms.setup = Nothing
-    End Sub
+    Inherits MachineTest
 
     ''' <summary>Job 1: setup fetches its three parts whole, one a timer tick, then stands at step 4.</summary>
     <Fact>
@@ -60,7 +48,27 @@ Public Class SetupTests
         CallMember(form, "PictureBox8_Click", form, EventArgs.Empty)
         Assert.False(form.Timer1.Enabled)
         Assert.True(form.PictureBox8.Enabled)
-        main.My.MyProject.Forms.Form1 = Nothing
+    End Sub
+
+    ''' <summary>A download reports its size and progress and arrives whole; a missing file fails and leaves nothing.</summary>
+    <Fact>
+    Public Sub Download_reports_progress_or_fails()
+        server.Files("/backup/part.bin") = Bytes(50000)
+        Dim downloader As New WebFileDownloader
+        Dim size, received As Long
+        Dim failure As Exception = Nothing
+        AddHandler downloader.FileDownloadSizeObtained, Sub(s) size = s
+        AddHandler downloader.AmountDownloadedChanged, Sub(r) received = r
+        AddHandler downloader.FileDownloadFailed, Sub(ex) failure = ex
+        Dim target As String = Path.GetTempFileName()
+        Assert.True(downloader.DownloadFileWithProgress(backupserverUrl & "part.bin", target))
+        Assert.Equal(50000, size)
+        Assert.Equal(50000, received)
+        Assert.Equal(server.Files("/backup/part.bin"), File.ReadAllBytes(target))
+        File.Delete(target)
+        Assert.False(downloader.DownloadFileWithProgress(backupserverUrl & "missing.bin", target))
+        Assert.IsType(Of Net.WebException)(failure)
+        Assert.False(File.Exists(target))
     End Sub
 
 End Class
