@@ -49,9 +49,9 @@ Partial Class msgfrmandquit
         '
         Me.Label2.Font = New System.Drawing.Font("Tahoma", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
         Me.Label2.ForeColor = System.Drawing.Color.Gray
-        Me.Label2.Location = New System.Drawing.Point(12, 155)
+        Me.Label2.Location = New System.Drawing.Point(12, 150)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(383, 32)
+        Me.Label2.Size = New System.Drawing.Size(383, 44)
         Me.Label2.TabIndex = 2
         Me.Label2.Text = "Label2"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -70,7 +70,7 @@ Partial Class msgfrmandquit
         '
         Me.Label3.Font = New System.Drawing.Font("Tahoma", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
         Me.Label3.ForeColor = System.Drawing.Color.Gray
-        Me.Label3.Location = New System.Drawing.Point(12, 189)
+        Me.Label3.Location = New System.Drawing.Point(12, 194)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(383, 64)
         Me.Label3.TabIndex = 13
