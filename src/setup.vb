@@ -149,6 +149,7 @@ Public Class setup
                 Me.Hide()
                 Form1.ShowDialog()
                 If quit Then
+                    Form1.Dispose()
                     stopandquit()
                     End
                 End If
