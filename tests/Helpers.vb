@@ -111,6 +111,10 @@ Public MustInherit Class MachineTest
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The program writes these beside its start folder, here the test host's.
+        For Each name As String In {"MySql.Data.dll", "Ionic.zip.dll", "database.zip", "tag.txt", "update.zip"}
+            IO.File.Delete(Application.StartupPath & "\" & name)
+        Next
         Environment.CurrentDirectory = startFolder
         server.Dispose()
         main.My.MyProject.Forms.Form1 = Nothing
