@@ -793,7 +793,11 @@ Public Class Form1
 
 
         psi3.FileName = "mysql.exe"
-        psi3.Arguments = "-u " & rootname & " -p" & RootPassword & "  -e  " & Chr(34) & "use " & dbname & "; source " & dbname & ".sql; " & Chr(34)
+        psi3.Arguments = "-u " & rootname & "  -e  " & Chr(34) & "use " & dbname & "; source " & dbname & ".sql; " & Chr(34)
+        ' The password goes to the client in its environment, not on its command line.
+        psi3.UseShellExecute = False
+        psi3.CreateNoWindow = True
+        psi3.EnvironmentVariables("MYSQL_PWD") = RootPassword
 
         Try
             psi3.WindowStyle = ProcessWindowStyle.Hidden
@@ -842,17 +846,26 @@ Public Class Form1
             Return False
         End If
 
+        Dim sqlText As String
         If Prog2Install = "QPOS" Then
-            psi3.Arguments = "-u " & rootname & " -p" & RootPassword & " -e " & Chr(34) & "create database qp_db001; create database qp_controldb; create database qp_template; grant all privileges on *.* to '" & mysqlUser & "'@'%' identified by '" & mysqluserpass & "';" & Chr(34)
+            sqlText = "create database qp_db001; create database qp_controldb; create database qp_template; grant all privileges on *.* to '" & mysqlUser & "'@'%' identified by '" & mysqluserpass & "';"
         Else
-            psi3.Arguments = "-u " & rootname & " -p" & RootPassword & " -e " & Chr(34) & "create database qacc_db001; create database qacc_controldb; create database qacc_template; create database mysqllic; grant all privileges on *.* to '" & mysqlUser & "'@'%' identified by '" & mysqluserpass & "';" & Chr(34)
+            sqlText = "create database qacc_db001; create database qacc_controldb; create database qacc_template; create database mysqllic; grant all privileges on *.* to '" & mysqlUser & "'@'%' identified by '" & mysqluserpass & "';"
         End If
+        ' The passwords go to the client in its environment and its input, not on its command line.
+        psi3.Arguments = "-u " & rootname
+        psi3.UseShellExecute = False
+        psi3.CreateNoWindow = True
+        psi3.RedirectStandardInput = True
+        psi3.EnvironmentVariables("MYSQL_PWD") = RootPassword
 
         Try
 
             psi3.WindowStyle = ProcessWindowStyle.Hidden
             p.StartInfo = psi3
             p.Start()
+            p.StandardInput.Write(sqlText)
+            p.StandardInput.Close()
             p.WaitForExit()
             TextBox1.Text &= ">>"
 

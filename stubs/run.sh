@@ -34,6 +34,7 @@ mkdir -p "$pkg/mysql/files/$bin" "$pkg/mysql/links"
 cp "$stubs/mysql/mysqlinstanceconfig.exe" "$stubs/mysql/mysql" "$pkg/mysql/files/$bin/"
 ln -s . "$pkg/mysql/links/C:\\${bin//\//\\}"
 ln -s "/$bin/mysql" "$pkg/mysql/links/mysql.exe"
+ln -s "/$bin/mysql" "$pkg/mysql/links/C:\\${bin//\//\\}\\mysql"
 crystal="Program Files/SAP BusinessObjects/Crystal Reports for .NET Framework 4.0"
 mkdir -p "$pkg/crystal/files/$crystal" "$pkg/crystal/links"
 echo "Stand-in for the report runtime." > "$pkg/crystal/files/$crystal/placeholder.txt"
@@ -55,9 +56,11 @@ server=$!
 trap 'kill $server' EXIT
 sed -i "s#http://download.shop.example/download/#http://127.0.0.1:$port/download/#" "$work/app/main.exe.config"
 
-# The machine: a fresh current folder, its own temp folder, msiexec on PATH.
+# The machine: a fresh current folder, its own temp folder, msiexec on PATH, and C: (Mono starts
+# "C:\A\b.exe" without the shell only when both that entry and C:/A/b.exe are there).
 machine=$work/machine
 mkdir -p "$machine/tmp"
+ln -s / "$machine/C:"
 touch "$machine/services.txt"
 cd "$machine"
 export PATH="$stubs:$PATH" TMPDIR="$machine/tmp"

@@ -40,12 +40,16 @@ Public Class Step2Tests
     Public Sub Creates_databases_and_firewall_rule()
         Dim databases() As String = {"qacc_controldb", "qacc_db001", "qacc_template", "mysqllic"}
         Sql("DROP USER IF EXISTS qacc; DROP DATABASE IF EXISTS " & String.Join("; DROP DATABASE IF EXISTS ", databases))
+        ' The existing server's administrator, as mysqlfrm hands it on, with a space in the password.
+        Sql("CREATE OR REPLACE USER 'setupadmin'@'localhost' IDENTIFIED BY 'pass word'; GRANT ALL PRIVILEGES ON *.* TO 'setupadmin'@'localhost' WITH GRANT OPTION")
         ' The MySQL package as the installer lays it: its client under / (C:\ here), its links in the machine's folder.
         Dim bin As String = "/Program Files/MySQL/MySQL Server 5.5/bin"
         Directory.CreateDirectory(bin)
         Run("ln", "-sf /usr/bin/mariadb """ & bin & "/mysql""")
         Run("ln", "-sf /usr/bin/mariadb mysql.exe")
         Run("ln", "-s . ""C:\Program Files\MySQL\MySQL Server 5.5\bin""")
+        Run("ln", "-s """ & bin & "/mysql"" ""C:\Program Files\MySQL\MySQL Server 5.5\bin\mysql""")
+        Run("ln", "-s / C:") ' the machine's C:, for the client started without the shell
         Using zip As New Ionic.Zip.ZipFile()
             For Each name As String In databases
                 zip.AddEntry(name & ".sql", "CREATE TABLE t (id INT); INSERT INTO t VALUES (1), (2);")
@@ -53,6 +57,8 @@ Public Class Step2Tests
             zip.Save(Application.StartupPath & "\database.zip")
         End Using
         Dim form As Form1 = OpenForm1()
+        form.rootname = "setupadmin"
+        form.RootPassword = "pass word"
         SetField(form, "JobStep", 9)
         Tick(form)
         Assert.EndsWith("[OK]" & vbNewLine, form.TextBox1.Text)
