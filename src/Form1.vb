@@ -415,7 +415,7 @@ Public Class Form1
             p.Start()
             p.WaitForExit()
 
-            TextBox1.Text &= "[OK]" & vbNewLine
+            TextBox1.Text &= If(p.ExitCode = 0, "[OK]", "[FAIL]") & vbNewLine
             Timer2.Enabled = False
             JobStep += 1
             Timer1.Enabled = True
@@ -619,7 +619,7 @@ Public Class Form1
             p.Start()
             p.WaitForExit()
 
-            TextBox1.Text &= "[OK]" & vbNewLine
+            TextBox1.Text &= If(p.ExitCode = 0, "[OK]", "[FAIL]") & vbNewLine
             Timer2.Enabled = False
             incomplete = False
             processing = False
@@ -665,7 +665,7 @@ Public Class Form1
             p.Start()
             p.WaitForExit()
 
-            TextBox1.Text &= "[OK]" & vbNewLine & msg18 & msg17 & "..."
+            TextBox1.Text &= If(p.ExitCode = 0 Or p.ExitCode = 3010, "[OK]", "[FAIL]") & vbNewLine & msg18 & msg17 & "..."
             Timer2.Enabled = True
 
             processing = True
@@ -712,7 +712,7 @@ Public Class Form1
             p.Start()
             p.WaitForExit()
 
-            TextBox1.Text &= "[OK]" & vbNewLine
+            TextBox1.Text &= If(p.ExitCode = 0 Or p.ExitCode = 3010, "[OK]", "[FAIL]") & vbNewLine
 
             Timer2.Enabled = False
             JobStep += 1
@@ -750,7 +750,7 @@ Public Class Form1
             p.Start()
             p.WaitForExit()
             Timer2.Enabled = False
-            TextBox1.Text &= "[OK]" & vbNewLine
+            TextBox1.Text &= If(p.ExitCode = 0 Or p.ExitCode = 3010, "[OK]", "[FAIL]") & vbNewLine
             processing = False
 
         Catch ex As Exception
@@ -1241,7 +1241,11 @@ Public Class Form1
         Dim progver As String
         Dim onlineVer As String
         testProgramPath = Application.StartupPath & "\tag.txt"
-        progver = System.Version.Parse(Diagnostics.FileVersionInfo.GetVersionInfo(FwAApPath).FileVersion).ToString
+        Try
+            progver = System.Version.Parse(Diagnostics.FileVersionInfo.GetVersionInfo(FwAApPath).FileVersion).ToString
+        Catch ex As Exception
+            Return False
+        End Try
         If IO.File.Exists(testProgramPath) Then
             Dim sr As New StreamReader(testProgramPath)
             onlineVer = sr.ReadLine
@@ -1262,7 +1266,7 @@ Public Class Form1
         Dim Curversion() As String
         Dim Newversion() As String
         If onlineVer.Contains(".") Then
-            If onlineVer = Application.ProductVersion Then
+            If onlineVer = progver Then
                 Return False
             End If
 
