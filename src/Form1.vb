@@ -415,7 +415,8 @@ Public Class Form1
             p.Start()
             p.WaitForExit()
 
-            TextBox1.Text &= If(p.ExitCode = 0, "[OK]", "[FAIL]") & vbNewLine
+            If p.ExitCode <> 0 Then Throw New Exception("Exit code " & p.ExitCode)
+            TextBox1.Text &= "[OK]" & vbNewLine
             Timer2.Enabled = False
             JobStep += 1
             Timer1.Enabled = True
@@ -619,7 +620,8 @@ Public Class Form1
             p.Start()
             p.WaitForExit()
 
-            TextBox1.Text &= If(p.ExitCode = 0, "[OK]", "[FAIL]") & vbNewLine
+            If p.ExitCode <> 0 Then Throw New Exception("Exit code " & p.ExitCode)
+            TextBox1.Text &= "[OK]" & vbNewLine
             Timer2.Enabled = False
             incomplete = False
             processing = False
@@ -665,7 +667,8 @@ Public Class Form1
             p.Start()
             p.WaitForExit()
 
-            TextBox1.Text &= If(p.ExitCode = 0 Or p.ExitCode = 3010, "[OK]", "[FAIL]") & vbNewLine & msg18 & msg17 & "..."
+            If p.ExitCode <> 0 And p.ExitCode <> 3010 Then Throw New Exception("Exit code " & p.ExitCode)
+            TextBox1.Text &= "[OK]" & vbNewLine & msg18 & msg17 & "..."
             Timer2.Enabled = True
 
             processing = True
@@ -712,7 +715,8 @@ Public Class Form1
             p.Start()
             p.WaitForExit()
 
-            TextBox1.Text &= If(p.ExitCode = 0 Or p.ExitCode = 3010, "[OK]", "[FAIL]") & vbNewLine
+            If p.ExitCode <> 0 And p.ExitCode <> 3010 Then Throw New Exception("Exit code " & p.ExitCode)
+            TextBox1.Text &= "[OK]" & vbNewLine
 
             Timer2.Enabled = False
             JobStep += 1
@@ -750,7 +754,8 @@ Public Class Form1
             p.Start()
             p.WaitForExit()
             Timer2.Enabled = False
-            TextBox1.Text &= If(p.ExitCode = 0 Or p.ExitCode = 3010, "[OK]", "[FAIL]") & vbNewLine
+            If p.ExitCode <> 0 And p.ExitCode <> 3010 Then Throw New Exception("Exit code " & p.ExitCode)
+            TextBox1.Text &= "[OK]" & vbNewLine
             processing = False
 
         Catch ex As Exception
