@@ -1,6 +1,6 @@
 Public Class msgfrmask
 
-    Private Sub mysqlfrm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub msgfrmask_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Label4.Text = Msg7
         Label5.Text = Msg8

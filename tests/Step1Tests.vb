@@ -65,7 +65,7 @@ Public Class Step1Tests
         Assert.Equal("Step 1: Download the programs", form.Label4.Text)
         Assert.Equal("Finish", form.Label11.Text)
         Dim ask As msgfrmask = main.My.MyProject.Forms.msgfrmask
-        CallMember(ask, "mysqlfrm_Load", ask, EventArgs.Empty)
+        CallMember(ask, "msgfrmask_Load", ask, EventArgs.Empty)
         Assert.Equal("Try again", ask.Label4.Text)
         Assert.Equal("The database user name or password is wrong", ask.Label2.Text)
         CallMember(form, "PictureBox15_Click", form.PictureBox15, EventArgs.Empty)
