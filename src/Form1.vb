@@ -939,10 +939,7 @@ Public Class Form1
 
     Public Function unzip(pUpdatePath As String, mpath As String) As Boolean
         Try
-            Dim updatePath As String = pUpdatePath
-            Dim currentVersion As String
-            currentVersion = mpath
-            Using zipFile As ZipFile = ZipFile.Read(updatePath)
+            Using zipFile As ZipFile = ZipFile.Read(pUpdatePath)
                 Dim updateEntry As ZipEntry
                 For Each updateEntry In zipFile
                     updateEntry.Extract(mpath, ExtractExistingFileAction.OverwriteSilently)
@@ -1008,7 +1005,7 @@ Public Class Form1
                 HaveCrystal = False
                 Try
 
-                    Dim asm As System.Reflection.Assembly = System.Reflection.Assembly.Load("CrystalDecisions.CrystalReports.Engine, Version=13.0.2000.0, Culture=neutral,PublicKeyToken=692fbea5521e1304")
+                    System.Reflection.Assembly.Load("CrystalDecisions.CrystalReports.Engine, Version=13.0.2000.0, Culture=neutral,PublicKeyToken=692fbea5521e1304")
                     PictureBox7.Image = My.Resources.check
                     HaveCrystal = True
 
@@ -1386,7 +1383,7 @@ Public Class Form1
         'Checking Crystal report
         HaveCrystal = False
         Try
-            Dim asm As System.Reflection.Assembly = System.Reflection.Assembly.Load("CrystalDecisions.CrystalReports.Engine, Version=13.0.2000.0, Culture=neutral,PublicKeyToken=692fbea5521e1304")
+            System.Reflection.Assembly.Load("CrystalDecisions.CrystalReports.Engine, Version=13.0.2000.0, Culture=neutral,PublicKeyToken=692fbea5521e1304")
             PictureBox7.Image = My.Resources.check
             HaveCrystal = True
 
