@@ -1198,7 +1198,7 @@ Public Class Form1
 
     Function create_RequireProgram()
         Try
-            Dim askProgFolder As String = ""
+            Dim progFolder As String = ""
 
             Dim crystfile As String = ""
             Dim crystOringfile As String = ""
@@ -1206,20 +1206,20 @@ Public Class Form1
 
                 Case "QACC"
                     If Environment.Is64BitOperatingSystem Then
-                        askProgFolder = "C:\Program Files (x86)\Lanmemex\Qacc"
+                        progFolder = "C:\Program Files (x86)\Lanmemex\Qacc"
                     Else
-                        askProgFolder = "C:\Program Files\Lanmemex\Qacc\"
+                        progFolder = "C:\Program Files\Lanmemex\Qacc\"
                     End If
                 Case "QPOS"
                     If Environment.Is64BitOperatingSystem Then
-                        askProgFolder = "C:\Program Files (x86)\Lanmemex\QPos"
+                        progFolder = "C:\Program Files (x86)\Lanmemex\QPos"
                     Else
-                        askProgFolder = "C:\Program Files\Lanmemex\QPos"
+                        progFolder = "C:\Program Files\Lanmemex\QPos"
 
                     End If
             End Select
 
-            IO.Directory.CreateDirectory(askProgFolder & "\require_program")
+            IO.Directory.CreateDirectory(progFolder & "\require_program")
 
 
             If Environment.Is64BitOperatingSystem Then
@@ -1230,7 +1230,7 @@ Public Class Form1
                 crystOringfile = Cr32Bit
 
             End If
-            IO.File.Copy(crystfile, askProgFolder & "\require_program\" & crystOringfile)
+            IO.File.Copy(crystfile, progFolder & "\require_program\" & crystOringfile)
 
         Catch ex As Exception
 
@@ -1239,17 +1239,17 @@ Public Class Form1
     End Function
 
     Public Function check_version() As Boolean
-        Dim testProgramPath As String
+        Dim tagFilePath As String
         Dim progver As String
         Dim onlineVer As String
-        testProgramPath = Application.StartupPath & "\tag.txt"
+        tagFilePath = Application.StartupPath & "\tag.txt"
         Try
             progver = System.Version.Parse(Diagnostics.FileVersionInfo.GetVersionInfo(FwAApPath).FileVersion).ToString
         Catch ex As Exception
             Return False
         End Try
-        If IO.File.Exists(testProgramPath) Then
-            Dim sr As New StreamReader(testProgramPath)
+        If IO.File.Exists(tagFilePath) Then
+            Dim sr As New StreamReader(tagFilePath)
             onlineVer = sr.ReadLine
             sr.Close()
 
@@ -1314,7 +1314,7 @@ Public Class Form1
 
 
     End Function
-    Public Function Firewall_writeRule(xAppPAth As String, XruleName As String) As Boolean
+    Public Function Firewall_writeRule(appPath As String, ruleName As String) As Boolean
 
         Try
             Dim vCurrentProfiles, RuleObject, fwPolicy2
@@ -1330,9 +1330,9 @@ Public Class Form1
             ' Populate the authorized application object with our values
 
             ' programm path + name
-            RuleObject.processimagefilename = xAppPAth
+            RuleObject.processimagefilename = appPath
             ' programm name
-            RuleObject.Name = XruleName
+            RuleObject.Name = ruleName
 
             ' Scope: all addresses
             RuleObject.scope = 0
@@ -1471,25 +1471,25 @@ Public Class Form1
     End Sub
 
     Private Sub PictureBox12_Click(sender As Object, e As EventArgs) Handles PictureBox12.Click
-        Dim askProgFolder As String = ""
+        Dim progFolder As String = ""
         Select Case Prog2Install
             Case "QACC"
                 If Environment.Is64BitOperatingSystem Then
-                    askProgFolder = "C:\Program Files (x86)\Lanmemex\Qacc"
+                    progFolder = "C:\Program Files (x86)\Lanmemex\Qacc"
                 Else
-                    askProgFolder = "C:\Program Files\Lanmemex\Qacc\"
+                    progFolder = "C:\Program Files\Lanmemex\Qacc\"
                 End If
             Case "QPOS"
                 If Environment.Is64BitOperatingSystem Then
-                    askProgFolder = "C:\Program Files (x86)\Lanmemex\QPos"
+                    progFolder = "C:\Program Files (x86)\Lanmemex\QPos"
                 Else
-                    askProgFolder = "C:\Program Files\Lanmemex\QPos"
+                    progFolder = "C:\Program Files\Lanmemex\QPos"
                 End If
         End Select
         Try
 
 
-            Dim path As String = askProgFolder & "\ip.txt"
+            Dim path As String = progFolder & "\ip.txt"
             Dim Account As String = "Everyone"
 
             Dim FileInfo As New FileInfo(path)
