@@ -2,7 +2,7 @@
 # The start: builds the setup and the stand-ins, starts MariaDB (for MySQL) and the download server on
 # 127.0.0.1, lays out a fresh folder that stands in for the machine, and runs the setup in it.
 # Usage: bash stubs/run.sh [--mysql ROOTPASSWORD]
-#   --mysql installs and configures the MySQL package first, with that root password (job 7).
+#   --mysql installs and configures the MySQL package first, with that root password.
 set -euo pipefail
 stubs=$(cd "$(dirname "$0")" && pwd)
 work=$(mktemp -d /tmp/setup-run.XXXXXX)

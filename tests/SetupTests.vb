@@ -4,7 +4,7 @@ Imports main
 Public Class SetupTests
     Inherits MachineTest
 
-    ''' <summary>Job 1: setup fetches its three parts whole, one a timer tick, then stands at step 4.</summary>
+    ''' <summary>Setup fetches its three parts whole, one a timer tick, then stands at step 4.</summary>
     <Fact>
     Public Sub Setup_fetches_its_parts()
         For Each name As String In {"MySql.Data.dll", "Ionic.zip.dll", "database.zip"}
@@ -38,7 +38,7 @@ Public Class SetupTests
         Assert.Equal("today", File.ReadAllText(Application.StartupPath & "\MySql.Data.dll"))
     End Sub
 
-    ''' <summary>Job 2: without an answer from the download server, the download button does nothing.</summary>
+    ''' <summary>Without an answer from the download server, the download button does nothing.</summary>
     <Fact>
     Public Sub No_connection_leaves_download_button_idle()
         backupserverUrl = "http://127.0.0.1:" & TestServer.FreePort() & "/backup/"

@@ -4,7 +4,7 @@ Imports main
 Public Class Step1Tests
     Inherits MachineTest
 
-    ''' <summary>Job 3: the parts already there are marked; the others are not.</summary>
+    ''' <summary>The parts already there are marked; the others are not.</summary>
     <Fact>
     Public Sub Marks_parts_already_there()
         File.WriteAllLines("services.txt", {"MySQL55", "UltraViewService"})
@@ -32,7 +32,7 @@ Public Class Step1Tests
         Assert.False(form.checkSHopProgram())
     End Sub
 
-    ''' <summary>Job 4: unticking CheckBox2 swaps the download button for the addresses, and back.</summary>
+    ''' <summary>Unticking CheckBox2 swaps the download button for the addresses, and back.</summary>
     <Fact>
     Public Sub Fetch_parts_by_hand()
         Dim form As Form1 = OpenForm1()
@@ -53,7 +53,7 @@ Public Class Step1Tests
         Assert.False(form.PictureBox14.Enabled)
     End Sub
 
-    ''' <summary>Job 5: the flag switches the texts to English and back to Thai, the dialogs' too.</summary>
+    ''' <summary>The flag switches the texts to English and back to Thai, the dialogs' too.</summary>
     <Fact>
     Public Sub Language_flag_switches_texts()
         Dim form As Form1 = OpenForm1()
@@ -74,7 +74,7 @@ Public Class Step1Tests
         Assert.Equal("ดาวน์โหลด", form.Label12.Text)
     End Sub
 
-    ''' <summary>Job 6: one tick downloads each missing part whole, skips the one found, and marks them.</summary>
+    ''' <summary>One tick downloads each missing part whole, skips the one found, and marks them.</summary>
     <Fact>
     Public Sub Downloads_missing_parts()
         server.Files("/backup/mysql-5.5.28-winx64.msi") = Bytes(70000)

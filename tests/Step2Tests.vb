@@ -17,7 +17,7 @@ Public Class Step2Tests
         End Using
     End Function
 
-    ''' <summary>Job 7: wrong credentials leave MysqlUsername empty; right ones are handed to the install.</summary>
+    ''' <summary>Wrong credentials leave MysqlUsername empty; right ones are handed to the install.</summary>
     <Fact>
     Public Sub Existing_server_credentials_are_tried()
         Sql("CREATE OR REPLACE USER 'setuptest'@'%' IDENTIFIED BY 'right'")
@@ -35,7 +35,7 @@ Public Class Step2Tests
         Assert.Equal("right", form.RootPassword)
     End Sub
 
-    ''' <summary>Job 8: the databases are created, the user granted, the four files imported, the firewall rule written.</summary>
+    ''' <summary>The databases are created, the user granted, the four files imported, the firewall rule written.</summary>
     <Fact>
     Public Sub Creates_databases_and_firewall_rule()
         Dim databases() As String = {"qacc_controldb", "qacc_db001", "qacc_template", "mysqllic"}
@@ -93,7 +93,7 @@ Public Class Step2Tests
         Return form
     End Function
 
-    ''' <summary>Job 9: a newer tag.txt brings the update, unpacked into the program's folder.</summary>
+    ''' <summary>A newer tag.txt brings the update, unpacked into the program's folder.</summary>
     <Fact>
     Public Sub Newer_update_is_unpacked()
         server.Files("/qacc/update/tag.txt") = Text.Encoding.ASCII.GetBytes("1.0.0.1" & vbNewLine)
@@ -135,7 +135,7 @@ Public Class Step2Tests
         Assert.Equal(newer, main.My.MyProject.Forms.Form1.compare_currentVersion(onlineVer, progver))
     End Sub
 
-    ''' <summary>Job 10: step 3 puts the report runtime's installer into the program's require_program folder.</summary>
+    ''' <summary>Step 3 puts the report runtime's installer into the program's require_program folder.</summary>
     <Fact>
     Public Sub Finish_step_fills_require_program()
         File.WriteAllText(DownloadLocation & "CRRuntime_64bit_13_0_20.msi", "runtime")
@@ -147,7 +147,7 @@ Public Class Step2Tests
         Assert.Equal("Step 3 of 3", form.Label3.Text)
     End Sub
 
-    ''' <summary>Job 11: quitting ends an installer that still runs.</summary>
+    ''' <summary>Quitting ends an installer that still runs.</summary>
     <Fact>
     Public Sub Quit_ends_running_installers()
         File.Copy("/bin/sleep", machine & "/msiexec")
